@@ -40,7 +40,7 @@ Public Class ClassDrop
         ' When no file exists at the dragged path, the material is created first from the current
         ' family and material name. It is applied only if creation returns True.
         If System.IO.File.Exists(CTestDragDropData.DragString) = False Then
-            If FuncionesGlobales.CreateMaterialFile(FuncionesGlobales.m_MatFamily, FuncionesGlobales.m_MatCurrentMaterialName, FuncionesGlobales.m_MaterialPath + FuncionesGlobales.m_MatFamily + "\") = True Then FuncionesGlobales.SetMaterial(CTestDragDropData.DragString, obj_ref.ObjectUuid())
+            If FuncionesGlobales.CreateMaterialFile(FuncionesGlobales.m_MatFamily, FuncionesGlobales.m_MatCurrentMaterialName, FuncionesGlobales.m_MaterialPath + FuncionesGlobales.m_MatFamily + IO.Path.DirectorySeparatorChar) = True Then FuncionesGlobales.SetMaterial(CTestDragDropData.DragString, obj_ref.ObjectUuid())
         Else
             FuncionesGlobales.SetMaterial(CTestDragDropData.DragString, obj_ref.ObjectUuid())
         End If

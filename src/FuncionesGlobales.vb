@@ -95,10 +95,10 @@ Module FuncionesGlobales
             'Comprova que nomes existeix el fitxer
             'Si no exixteix el fitxer, el crea
             If Not File.Exists(matFile) Then
-                ' This writes m_MaterialPath + m_MatFamily + "\" + m_MatCurrentMaterialName +
+                ' This writes m_MaterialPath + m_MatFamily + separator + m_MatCurrentMaterialName +
                 ' ".rmtl" from the globals, not from the material argument, so those globals must
                 ' name the same file or the load below gets a path that does not exist.
-                CreateMaterialFile(m_MatFamily, m_MatCurrentMaterialName, m_MaterialPath + m_MatFamily + "\")
+                CreateMaterialFile(m_MatFamily, m_MatCurrentMaterialName, m_MaterialPath + m_MatFamily + Path.DirectorySeparatorChar)
             End If
 
             Dim mymaterial As MRhinoMaterialTable = Nothing
@@ -165,7 +165,7 @@ Module FuncionesGlobales
             'Comprova que nomes existeix el fitxer
             'Si no exixteix el fitxer, el crea
             If Not File.Exists(matFile) Then
-                CreateMaterialFile(m_MatFamily, m_MatCurrentMaterialName, m_MaterialPath + m_MatFamily + "\")
+                CreateMaterialFile(m_MatFamily, m_MatCurrentMaterialName, m_MaterialPath + m_MatFamily + Path.DirectorySeparatorChar)
             End If
 
             Dim mymaterial As MRhinoMaterialTable = Nothing

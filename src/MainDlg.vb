@@ -92,7 +92,7 @@ Partial Public Class MainDlg
         m_dialogLoaded = True
 
         ' The paths are joined without a separator, so m_EnvironmentPath must already end with a
-        ' backslash. Default.renv is created on first use and then applied.
+        ' separator. Default.renv is created on first use and then applied.
         If System.IO.File.Exists(m_EnvironmentPath & "Default.renv") = False Then
             CreateEnvFile("Default", m_EnvironmentPath)
         End If
@@ -138,7 +138,7 @@ Partial Public Class MainDlg
         myDirectory = m_GroundPlanePath
         If Not folder Is Nothing Then
             hasFolder = True
-            myDirectory = myDirectory & folder & "\"
+            myDirectory = myDirectory & folder & IO.Path.DirectorySeparatorChar
         End If
 
         m_currentGPPath = myDirectory
@@ -233,7 +233,7 @@ Partial Public Class MainDlg
         Dim files() As String
         myDirectory = m_EnvironmentPath
         If Not folder Is Nothing Then
-            myDirectory = myDirectory & folder & "\"
+            myDirectory = myDirectory & folder & IO.Path.DirectorySeparatorChar
         End If
 
         ' No GoUp entry is added for environments, so this list stays rooted at whatever folder
@@ -376,7 +376,7 @@ Partial Public Class MainDlg
             ' This flag is cleared only by the GoUp click, so it stays True across later folder
             ' loads until then.
             m_MaterialIsInSubfolder = True
-            myDirectory = myDirectory & folder & "\"
+            myDirectory = myDirectory & folder & IO.Path.DirectorySeparatorChar
         End If
 
         m_currentMaterialPath = myDirectory
@@ -527,7 +527,7 @@ Partial Public Class MainDlg
 
     Private Sub ButtonX18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX18.Click
         ' The path is wrapped in quotes so that spaces in PlugInPath survive the script parser.
-        RMA.Rhino.RhUtil.RhinoApp().RunScript("_-Run " & Chr(34) & PlugInPath & "\RhinoGold Render Studio.chm" & Chr(34))
+        RMA.Rhino.RhUtil.RhinoApp().RunScript("_-Run " & Chr(34) & PlugInPath & IO.Path.DirectorySeparatorChar & "RhinoGold Render Studio.chm" & Chr(34))
     End Sub
 
     Private Sub MainDlg_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave

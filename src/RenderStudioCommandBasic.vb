@@ -116,7 +116,7 @@ Public Class RenderStudioSetGroundPlane
         ' The material file is created from the family and material name when it is absent.
         If Not File.Exists(myCurrentGPMfilename) Then
             Dim newGPMname = m_GPFamily + "_" + m_GPCurrentMaterialName
-            CreateGPMaterialFile(m_GPFamily, m_GPCurrentMaterialName, m_GroundPlanePath + m_GPFamily + "\")
+            CreateGPMaterialFile(m_GPFamily, m_GPCurrentMaterialName, m_GroundPlanePath + m_GPFamily + Path.DirectorySeparatorChar)
         End If
 
         iterator2 = New MRhinoObjectIterator(IRhinoObjectIterator.object_state.normal_or_locked_objects, IRhinoObjectIterator.object_category.active_objects)

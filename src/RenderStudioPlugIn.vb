@@ -136,20 +136,20 @@ Partial Public Class RenderStudioPlugIn
             Presets.isLicenseOK = False
             Return True
         End If
-        m_userfolder &= "\Render Studio for Brazil"
+        m_userfolder &= Path.DirectorySeparatorChar & "Render Studio for Brazil"
         m_installationPath = My.Application.Info.DirectoryPath.ToString
 
         If (Not Directory.Exists(m_userfolder)) Then
             Directory.CreateDirectory(m_installationPath)
             isCopyingMaterialsNow = True
-            m_OriginFolder = m_installationPath + "\system\"
+            m_OriginFolder = m_installationPath + Path.DirectorySeparatorChar + "system" + Path.DirectorySeparatorChar
             m_targetFolder = m_userfolder
             ActualizaEnvirontment()
         End If
 
-        m_GroundPlanePath = m_userfolder & "\Ground Planes\"
-        m_EnvironmentPath = m_userfolder & "\Environments\"
-        m_MaterialPath = m_userfolder & "\Materials\"
+        m_GroundPlanePath = m_userfolder & Path.DirectorySeparatorChar & "Ground Planes" & Path.DirectorySeparatorChar
+        m_EnvironmentPath = m_userfolder & Path.DirectorySeparatorChar & "Environments" & Path.DirectorySeparatorChar
+        m_MaterialPath = m_userfolder & Path.DirectorySeparatorChar & "Materials" & Path.DirectorySeparatorChar
 
         m_GroundPlanePath = m_GroundPlanePath.Replace("\\", "\")
         m_EnvironmentPath = m_EnvironmentPath.Replace("\\", "\")

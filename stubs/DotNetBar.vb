@@ -93,7 +93,7 @@ Namespace DevComponents.DotNetBar
     ''' <summary>A tab: its header button, the panel it shows and its Click.</summary>
     Public Class TabItem
         Inherits Component
-        Friend ReadOnly Header As New Button With {.AutoSize = True}
+        Friend ReadOnly Header As New Button With {.Size = New Size(69, 22), .Margin = Padding.Empty, .FlatStyle = FlatStyle.Flat}
         Public Property AttachedControl As Control
         Public Property Name As String
         Public Event Click As EventHandler
@@ -147,6 +147,7 @@ Namespace DevComponents.DotNetBar
 
         Public Sub New()
             Tabs = New TabItemCollection(Me)
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Controls.Add(m_headers)
         End Sub
 
