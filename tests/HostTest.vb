@@ -13,6 +13,9 @@ Public MustInherit Class HostTest
     Private ReadOnly m_history As New Text.StringBuilder()
 
     Protected Sub New(ParamArray args As String())
+        m_shaexecutat = False
+        isCopyingMaterialsNow = False
+        myCurrentGPMfilename = Nothing
         Host = New RhinoHost.HostWindow(GetType(RenderStudioPlugIn).Assembly, args)
         App = RhUtil.RhinoApp()
         Doc = App.ActiveDoc()
@@ -31,8 +34,6 @@ Public MustInherit Class HostTest
     ''' </summary>
     Protected Sub BehindLicence()
         Presets.isLicenseOK = True
-        isCopyingMaterialsNow = False
-        m_shaexecutat = False
         PlugInPath = OutputFolder
         m_userfolder = TempFolder & Separator & "Render Studio for Brazil"
         Call New CopyFilesDlg().CopyDirectory(OutputFolder & Separator & "system", m_userfolder, True)
@@ -55,6 +56,52 @@ Public MustInherit Class HostTest
             Return CType(App.PlugInObjects("Brazil for Rhino"), RhinoHost.BrazilRenderer)
         End Get
     End Property
+
+    ''' <summary>Raises a control's event as a user's action would.</summary>
+    Protected Shared Sub Raise(control As Control, handler As String, e As EventArgs)
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
+    End Sub
+
+    ''' <summary>Selects the list's item of that text and gives it.</summary>
+    Protected Shared Function SelectItem(list As ListView, text As String) As ListViewItem
+        Dim item = list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = text)
+        item.Selected = True
+        Return item
+    End Function
+
+    ''' <summary>Runs the action, closes the message box it shows and gives the box's texts.</summary>
+    Protected Shared Function MessageShownBy(action As Action) As String
+        Dim texts As String = Nothing
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                If box Is Nothing Then Return
+                timer.Stop()
+                texts = String.Join("|", box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                    Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(box))) & "|" & box.Text
+                box.Close()
+            End Sub
+        timer.Start()
+        action()
+        timer.Dispose()
+        Return texts
+    End Function
+
+    Protected Function AddBox(a As String, b As String) As MRhinoObject
+        App.RunScript("_Box " & a & " " & b)
+        Return Doc.Objects.Last()
+    End Function
+
+    ''' <summary>The name of the document material the object has, or Nothing.</summary>
+    Protected Function MaterialOf(obj As MRhinoObject) As String
+        Dim index = obj.Attributes().m_material_index
+        Return If(index < 0, Nothing, Doc.m_material_table(index).m_material_name)
+    End Function
+
+    Protected Function Planes() As List(Of MRhinoInstanceObject)
+        Return Doc.Objects.OfType(Of MRhinoInstanceObject)().ToList()
+    End Function
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
