@@ -1,10 +1,62 @@
-''' <summary>Job 1: the host loads the plug-in, and the licence check refuses it.</summary>
+''' <summary>Job 1: the load, the licence refusal, the user folder and the first-run copy.</summary>
 Public Class LoadTests
     Inherits HostTest
 
     <Fact>
     Public Sub LoadRefusesTheLicence()
         Assert.False(Presets.isLicenseOK)
-        Assert.Contains("The RhinoGold license is expired", History())
+        Assert.Contains("Plug-in: RhinoGold Render Studio for Brazil r/s 1.0.0.0", History())
+        Assert.Contains("Company Name", History())
+        Assert.Contains("The RhinoGold license is expired. I'm sorry I can not run RhinoGold Render Studio for Brazil r/s", History())
+        Assert.Equal(OutputFolder, PlugInPath)
+    End Sub
+
+    <Fact>
+    Public Sub UserFolderComesFromTheRegistry()
+        Dim key = "Software\\IXVANOR Solutions\\RhinoGold\\2.0"
+        is64 = False
+        Using values = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(key)
+            values.SetValue("UserFolder", TempFolder)
+            values.SetValue("CDKey", "")
+        End Using
+        Try
+            Assert.Equal(TempFolder, LeerRegistro("UserFolder"))
+            Assert.Null(LeerRegistro("CDKey"))
+            Assert.Null(LeerRegistro("Missing"))
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(key)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FirstRunCopyFillsTheUserFolderAndCloses()
+        Dim target = TempFolder & Separator & "Render Studio for Brazil"
+        isCopyingMaterialsNow = True
+        Using dlg As New CopyFilesDlg() With {.m_originalFolder = OutputFolder & Separator & "system" & Separator, .m_targetFolder = target}
+            dlg.ShowDialog(Host)
+            Assert.Equal(dlg.ProgressBarX1.Maximum, dlg.ProgressBarX1.Value)
+            Assert.Equal("100%", dlg.ProgressBarX1.Text)
+        End Using
+        Assert.False(isCopyingMaterialsNow)
+        Assert.True(File.Exists(target & Separator & "Materials" & Separator & "Gold Yellow" & Separator & "Rose (Matte).png"))
+        Assert.Equal(15, Directory.GetFiles(target & Separator & "Environments").Length)
+    End Sub
+
+    <Fact>
+    Public Sub CopyDirectoryOverwritesOrSkipsNestedFiles()
+        Dim source = Path.Combine(TempFolder, "a")
+        Dim target = Path.Combine(TempFolder, "b")
+        Directory.CreateDirectory(Path.Combine(source, "c", "d"))
+        File.WriteAllText(Path.Combine(source, "c", "d", "f.txt"), "new")
+        Dim dlg As New CopyFilesDlg()
+        dlg.CopyDirectory(source, target)
+        Assert.Equal("new", File.ReadAllText(Path.Combine(target, "c", "d", "f.txt")))
+        File.WriteAllText(Path.Combine(source, "c", "d", "f.txt"), "newer")
+        dlg.CopyDirectory(source, target)
+        Assert.Equal("new", File.ReadAllText(Path.Combine(target, "c", "d", "f.txt")))
+        dlg.CopyDirectory(source, target, True)
+        Assert.Equal("newer", File.ReadAllText(Path.Combine(target, "c", "d", "f.txt")))
+        Assert.Throws(Of DirectoryNotFoundException)(Sub() dlg.CopyDirectory(Path.Combine(TempFolder, "none"), target))
+        Assert.Throws(Of DirectoryNotFoundException)(Sub() dlg.CopyDirectory(source, Path.Combine(TempFolder, "none", "b")))
     End Sub
 End Class
