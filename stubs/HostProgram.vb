@@ -65,6 +65,7 @@ Namespace RhinoHost
 
         Protected Overrides Sub OnLoad(e As EventArgs)
             MyBase.OnLoad(e)
+            ActiveControl = Prompt
             For Each script In m_commands
                 m_app.RunScript(script)
             Next
