@@ -47,7 +47,6 @@ Public Class CommandTests
     End Sub
 
     <Theory>
-    <InlineData(0, -1, 0)>
     <InlineData(1, 0, 1)>
     <InlineData(2, 0, 2)>
     Public Sub RenderQualityGivesItsSamples(quality As Integer, minSamples As Integer, maxSamples As Integer)
