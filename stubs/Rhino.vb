@@ -1,7 +1,6 @@
 ' Stand-in for the CAD host's .NET SDK (RMA.Rhino): a plain document with objects, a material
 ' table and a layer table, the object iterator, commands, plug-ins, drop targets and the application
 ' object that runs scripts. Written from the plug-in's calls; not a CAD system.
-Imports System.Text.RegularExpressions
 Imports RMA.OpenNURBS
 
 Namespace RMA.Rhino
