@@ -69,6 +69,11 @@ Public MustInherit Class HostTest
         Return item
     End Function
 
+    ''' <summary>The list's item texts in order.</summary>
+    Protected Shared Function ItemTexts(list As ListView) As IEnumerable(Of String)
+        Return list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t)
+    End Function
+
     ''' <summary>Runs the action, closes the message box it shows and gives the box's texts.</summary>
     Protected Shared Function MessageShownBy(action As Action) As String
         Dim texts As String = Nothing

@@ -60,10 +60,10 @@ Public Class StudioTests
         BehindLicence()
         AddBox("0,0,0", "10,4,3")
         Dim list = OpenStudio().ListView1
-        Assert.Equal({"Stone", "Wood Floor"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t))
+        Assert.Equal({"Stone", "Wood Floor"}, ItemTexts(list))
         SelectItem(list, "Stone")
         Raise(list, "OnDoubleClick", EventArgs.Empty)
-        Assert.Equal({"...", "Marble (Polished)", "Slate, Dark"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t))
+        Assert.Equal({"...", "Marble (Polished)", "Slate, Dark"}, ItemTexts(list))
         SelectItem(list, "Slate, Dark")
         Raise(list, "OnDoubleClick", EventArgs.Empty)
         Dim file = m_GroundPlanePath & "Stone" & Separator & "Slate, Dark.rmtl"
@@ -93,7 +93,7 @@ Public Class StudioTests
         Assert.Equal(m_MaterialPath & "Gold Yellow" & Separator & "Rose (Matte).rmtl", MaterialOf(box))
         SelectItem(list, "...")
         Raise(list, "OnMouseClick", click)
-        Assert.Equal({"Gold Yellow", "Silver"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t))
+        Assert.Equal({"Gold Yellow", "Silver"}, ItemTexts(list))
     End Sub
 
     <Fact>
@@ -102,8 +102,8 @@ Public Class StudioTests
         Directory.CreateDirectory(m_MaterialPath & ".svn")
         Directory.CreateDirectory(m_GroundPlanePath & ".svn")
         Dim dlg = OpenStudio()
-        Assert.DoesNotContain(".svn", dlg.ListViewMaterials.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
-        Assert.DoesNotContain(".svn", dlg.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+        Assert.DoesNotContain(".svn", ItemTexts(dlg.ListViewMaterials))
+        Assert.DoesNotContain(".svn", ItemTexts(dlg.ListView1))
     End Sub
 
     <Fact>
