@@ -473,8 +473,11 @@ Partial Public Class MainDlg
             ' DoDragDrop does not return until the drop completes or is cancelled.
             dobj.SetData(New CTestDragDropData(str))
 
-            ' Initiates the drag-and-drop operation.
-            ListViewMaterials.DoDragDrop(dobj, DragDropEffects.Copy Or DragDropEffects.Move)
+            ' Initiates the drag-and-drop operation. Mono raises no MouseClick after a drag that
+            ' nothing took, so there the click is handled here.
+            If ListViewMaterials.DoDragDrop(dobj, DragDropEffects.Copy Or DragDropEffects.Move) = DragDropEffects.None AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                ListViewMaterials_MouseClick(sender, e)
+            End If
 
         End If
 

@@ -69,6 +69,17 @@ Public MustInherit Class HostTest
         Return item
     End Function
 
+    ''' <summary>Clicks the list's item of that text with the pointer, as a user does, and handles what follows.</summary>
+    Protected Shared Sub ClickItem(list As ListView, text As String)
+        Dim bounds = list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = text).Bounds
+        Dim point = list.PointToScreen(New Drawing.Point(bounds.X + bounds.Width \ 2, bounds.Y + bounds.Height \ 2))
+        Dim xdotool = Diagnostics.Process.Start("xdotool", $"mousemove {point.X} {point.Y} click 1")
+        Dim done = DateTime.Now.AddMilliseconds(300)
+        While Not xdotool.HasExited OrElse DateTime.Now < done
+            Application.DoEvents()
+        End While
+    End Sub
+
     ''' <summary>The list's item texts in order.</summary>
     Protected Shared Function ItemTexts(list As ListView) As IEnumerable(Of String)
         Return list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t)

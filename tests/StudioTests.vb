@@ -79,20 +79,19 @@ Public Class StudioTests
     Public Sub ClickedMaterialGoesToTheSelectedObjects()
         BehindLicence()
         Dim box = AddBox("0,0,0", "1,1,1")
-        Dim list = OpenStudio().ListViewMaterials
-        Dim click As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
-        SelectItem(list, "Gold Yellow")
-        Raise(list, "OnMouseClick", click)
-        SelectItem(list, "Rose (Matte)")
-        Raise(list, "OnMouseClick", click)
-        Assert.Contains("Please select at least one object to apply the material!", History())
+        Dim dlg = OpenStudio()
+        dlg.TabControl1.SelectedTabIndex = 2
+        Dim list = dlg.ListViewMaterials
+        ClickItem(list, "Gold Yellow")
+        Assert.Equal({"...", "Polished-1", "Rose (Matte)"}, ItemTexts(list))
+        ClickItem(list, "Rose (Matte)")
+        Assert.Single(Text.RegularExpressions.Regex.Matches(History(), "Please select at least one object to apply the material!"))
         Assert.Null(MaterialOf(box))
         box.IsSelected = True
-        Raise(list, "OnMouseClick", click)
+        ClickItem(list, "Rose (Matte)")
         Assert.Contains("Materials applied!", History())
         Assert.Equal(m_MaterialPath & "Gold Yellow" & Separator & "Rose (Matte).rmtl", MaterialOf(box))
-        SelectItem(list, "...")
-        Raise(list, "OnMouseClick", click)
+        ClickItem(list, "...")
         Assert.Equal({"Gold Yellow", "Silver"}, ItemTexts(list))
     End Sub
 
