@@ -90,10 +90,10 @@ Namespace DevComponents.DotNetBar
         Public Property TabItem As TabItem
     End Class
 
-    ''' <summary>A tab: its header button, the panel it shows and its Click.</summary>
+    ''' <summary>A tab: its header, the panel it shows and its Click.</summary>
     Public Class TabItem
         Inherits Component
-        Friend ReadOnly Header As New Button With {.Size = New Size(69, 22), .Margin = Padding.Empty, .FlatStyle = FlatStyle.Flat}
+        Friend ReadOnly Header As New Label With {.AutoSize = True, .Padding = New Padding(3), .Margin = Padding.Empty, .BorderStyle = BorderStyle.FixedSingle}
         Public Property AttachedControl As Control
         Public Property Name As String
         Public Event Click As EventHandler
