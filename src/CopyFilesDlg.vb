@@ -26,8 +26,9 @@ Public Class CopyFilesDlg
         ' InvokeRequired checks to see if it's a different thread 
         ' trying to access the form. If it is, it returns True and the
         ' whole method is invoked on the form's thread instead of the one
-        ' that called the test method.
-        If Me.ProgressBarX1.InvokeRequired Then
+        ' that called the test method. A closed dialog has no handle left, so the copy goes on
+        ' and the value is set directly.
+        If Me.ProgressBarX1.InvokeRequired AndAlso Me.IsHandleCreated Then
             ' Using the delegate I just set up, I call this method on the form's thread
             Dim d As New SetProgressValueMaxCallback(AddressOf SetProgressMaxValue)
             ' Invoke blocks the worker until the form's thread has applied the value.
@@ -44,8 +45,9 @@ Public Class CopyFilesDlg
         ' InvokeRequired checks to see if it's a different thread 
         ' trying to access the form. If it is, it returns True and the
         ' whole method is invoked on the form's thread instead of the one
-        ' that called the test method.
-        If Me.ProgressBarX1.InvokeRequired Then
+        ' that called the test method. A closed dialog has no handle left, so the copy goes on
+        ' and the value is set directly.
+        If Me.ProgressBarX1.InvokeRequired AndAlso Me.IsHandleCreated Then
             ' Using the delegate I just set up, I call this method on the form's thread
             Dim d As New SetProgressValueCallback(AddressOf SetProgressValue)
             Me.Invoke(d, New Object() {value})
@@ -69,8 +71,9 @@ Public Class CopyFilesDlg
         ' InvokeRequired checks to see if it's a different thread 
         ' trying to access the form. If it is, it returns True and the
         ' whole method is invoked on the form's thread instead of the one
-        ' that called the test method.
-        If Me.ProgressBarX1.InvokeRequired Then
+        ' that called the test method. A closed dialog has no handle left, so the copy goes on
+        ' and the value is set directly.
+        If Me.ProgressBarX1.InvokeRequired AndAlso Me.IsHandleCreated Then
             ' Using the delegate I just set up, I call this method on the form's thread
             Dim d As New SetLabelValueCallback(AddressOf SetProgressText)
             Me.Invoke(d, New Object() {value})
@@ -81,7 +84,8 @@ Public Class CopyFilesDlg
     End Sub
 
     Private Sub CloseDialog(ByVal dlg As CopyFilesDlg)
-        If Me.InvokeRequired Then
+        ' A dialog the user closed during the copy has no handle left, and is closed directly.
+        If Me.InvokeRequired AndAlso Me.IsHandleCreated Then
             Dim d As New SetCloseDialogCallback(AddressOf CloseDialog)
             Me.Invoke(d, New Object() {dlg})
         Else
@@ -120,15 +124,21 @@ Public Class CopyFilesDlg
     End Sub
 
     Public Sub setFolderToCopy()
-        If Not Directory.Exists(m_originalFolder) Then Return
-        If Not Directory.Exists(m_targetFolder) Then Directory.CreateDirectory(m_targetFolder)
-        ' Overwrite is True, so existing files in the target are replaced.
-        CopyDirectory(m_originalFolder, m_targetFolder, True)
-        ' Forces the bar to 100% even when fewer files than Maximum were copied.
-        SetProgressValue(ProgressBarX1.Maximum)
-        ' The flag is cleared on the worker thread before the dialog is asked to close.
-        FuncionesGlobales.isCopyingMaterialsNow = False
-        CloseDialog(Me)
+        Try
+            If Not Directory.Exists(m_originalFolder) Then Return
+            If Not Directory.Exists(m_targetFolder) Then Directory.CreateDirectory(m_targetFolder)
+            ' Overwrite is True, so existing files in the target are replaced.
+            CopyDirectory(m_originalFolder, m_targetFolder, True)
+            ' Forces the bar to 100% even when fewer files than Maximum were copied.
+            SetProgressValue(ProgressBarX1.Maximum)
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            RMA.Rhino.RhUtil.RhinoApp.Print("There is a problem copying the materials: " & ex.Message & vbCrLf)
+        Finally
+            ' However the copy ends, the flag is cleared on the worker thread before the dialog is
+            ' asked to close.
+            FuncionesGlobales.isCopyingMaterialsNow = False
+            CloseDialog(Me)
+        End Try
     End Sub
 
     ''' <summary>

@@ -140,7 +140,7 @@ Partial Public Class RenderStudioPlugIn
         m_installationPath = My.Application.Info.DirectoryPath.ToString
 
         If (Not Directory.Exists(m_userfolder)) Then
-            Directory.CreateDirectory(m_installationPath)
+            Directory.CreateDirectory(m_userfolder)
             isCopyingMaterialsNow = True
             m_OriginFolder = m_installationPath + Path.DirectorySeparatorChar + "system" + Path.DirectorySeparatorChar
             m_targetFolder = m_userfolder

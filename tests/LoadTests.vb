@@ -40,6 +40,39 @@ Public Class LoadTests
         Assert.False(isCopyingMaterialsNow)
         Assert.True(File.Exists(target & Separator & "Materials" & Separator & "Gold Yellow" & Separator & "Rose (Matte).png"))
         Assert.Equal(15, Directory.GetFiles(target & Separator & "Environments").Length)
+        ' The user closes the dialog when the bar first moves: the copy goes on to the end.
+        Dim many = Directory.CreateDirectory(TempFolder & Separator & "many").FullName
+        For i = 1 To 100
+            File.WriteAllText(many & Separator & i & ".rmtl", "")
+        Next
+        CopyWithDialog(many, TempFolder & Separator & "closed", True)
+        Assert.Equal(100, Directory.GetFiles(TempFolder & Separator & "closed").Length)
+    End Sub
+
+    ''' <summary>Shows the copy dialog as the first start does and waits until the copy ends.</summary>
+    Private Sub CopyWithDialog(source As String, target As String, Optional closeWhenTheBarMoves As Boolean = False)
+        isCopyingMaterialsNow = True
+        Dim dlg As New CopyFilesDlg() With {.m_originalFolder = source, .m_targetFolder = target}
+        If closeWhenTheBarMoves Then AddHandler dlg.ProgressBarX1.TextChanged, Sub() If dlg.Visible AndAlso dlg.ProgressBarX1.Value > 0 Then dlg.Close()
+        dlg.ShowDialog(Host)
+        Dim done = DateTime.Now.AddSeconds(10)
+        While isCopyingMaterialsNow AndAlso DateTime.Now < done
+            Application.DoEvents()
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub FirstRunCopyEndsOnAMissingSourceOrALockedFile()
+        Dim target = TempFolder & Separator & "target"
+        CopyWithDialog(TempFolder & Separator & "none", target)
+        Assert.False(isCopyingMaterialsNow)
+        Assert.False(Directory.Exists(target))
+        Directory.CreateDirectory(target)
+        Using File.Open(target & Separator & "Default.png", FileMode.Create, FileAccess.Write, FileShare.None)
+            CopyWithDialog(OutputFolder & Separator & "system" & Separator & "Environments", target)
+        End Using
+        Assert.False(isCopyingMaterialsNow)
+        Assert.Contains("There is a problem copying the materials", History())
     End Sub
 
     <Fact>
