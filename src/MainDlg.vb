@@ -50,16 +50,19 @@ Partial Public Class MainDlg
         If Not System.IO.Directory.Exists(m_GroundPlanePath) Then
             RMA.Rhino.RhUtil.RhinoApp().Print("There is a problem in Ground Plane folder" & vbCrLf)
             Me.Close()
+            Exit Sub
         End If
 
         If Not System.IO.Directory.Exists(m_EnvironmentPath) Then
             RMA.Rhino.RhUtil.RhinoApp().Print("There is a problem in Environment folder" & vbCrLf)
             Me.Close()
+            Exit Sub
         End If
 
         If Not System.IO.Directory.Exists(m_MaterialPath) Then
             RMA.Rhino.RhUtil.RhinoApp().Print("There is a problem in Material folder" & vbCrLf)
             Me.Close()
+            Exit Sub
         End If
 
         ' Iniciar, per definir el tipus de seleccions que volem que es puguin fer

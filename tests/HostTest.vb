@@ -122,6 +122,8 @@ Public MustInherit Class HostTest
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             form.Close()
+            ' Mono puts a form back in OpenForms after its Load, even when the Load closed it.
+            If form.IsDisposed Then GetType(FormCollection).GetMethod("Remove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Application.OpenForms, {form})
         Next
         Host.Dispose()
         Presets.isLicenseOK = False

@@ -30,6 +30,16 @@ Public Class StudioTests
         Assert.False(App.RunScript("! _RhinoGoldRenderStudio", 0))
         Assert.Contains("Creating materials... Please wait", History())
         Assert.Empty(Application.OpenForms.OfType(Of MainDlg)())
+        isCopyingMaterialsNow = False
+        Directory.Delete(m_MaterialPath, True)
+        Dim failure As Exception = Nothing
+        Dim handler As Threading.ThreadExceptionEventHandler = Sub(sender, e) failure = e.Exception
+        AddHandler Application.ThreadException, handler
+        App.RunScript("! _RhinoGoldRenderStudio", 0)
+        RemoveHandler Application.ThreadException, handler
+        Assert.Null(failure)
+        Assert.Contains("There is a problem in Material folder", History())
+        Assert.DoesNotContain(Application.OpenForms.OfType(Of MainDlg)(), Function(f) f.Visible)
     End Sub
 
     <Theory>
