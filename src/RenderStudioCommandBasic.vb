@@ -107,6 +107,7 @@ Public Class RenderStudioSetGroundPlane
         'http://www.rhino3d.com/support/faq/determine-if-user-pressed-escape-inside-runrhinoscript
 
         If RhUtil.RhinoApp().RunScript(strcmdline, 0) = False Then
+            rs.EnableRedraw(True)
             Return IRhinoCommand.result.failure
         End If
 

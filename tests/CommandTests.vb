@@ -44,6 +44,10 @@ Public Class CommandTests
         Assert.False(App.RunScript("! _RenderStudioSetGroundPlane"))
         Assert.Contains("Ground Plane Material is not defined!", History())
         Assert.Empty(Planes())
+        UseGroundPlane("Stone", "Marble (Polished)")
+        App.PlugInObjects.Remove("Brazil for Rhino")
+        Assert.False(App.RunScript("! _RenderStudioSetGroundPlane"))
+        Assert.True(App.RedrawEnabled)
     End Sub
 
     <Theory>
