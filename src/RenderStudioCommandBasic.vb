@@ -183,7 +183,12 @@ Public Class RenderTotsTerres
 
         Dim FilesArray As String() = Nothing
 
-        FilesArray = Directory.GetFiles("C:\Users\Taltezo\Desktop\Suelos\", "*.rmtl")
+        Try
+            FilesArray = Directory.GetFiles("C:\Users\Taltezo\Desktop\Suelos\", "*.rmtl")
+        Catch ex As DirectoryNotFoundException
+            RhUtil.RhinoApp().Print(ex.Message & vbCrLf)
+            Return IRhinoCommand.result.failure
+        End Try
 
         For Each myfile As String In FilesArray
             ' Every "rmtl" in the path becomes "jpg", so floor.rmtl gives floor.jpg beside it.

@@ -22,7 +22,12 @@ Public Class TotsMaterials
 
         Dim FilesArray As String() = Nothing
 
-        FilesArray = Directory.GetFiles("C:\Users\Taltezo\Desktop\Materials\", "*.rmtl")
+        Try
+            FilesArray = Directory.GetFiles("C:\Users\Taltezo\Desktop\Materials\", "*.rmtl")
+        Catch ex As DirectoryNotFoundException
+            RhUtil.RhinoApp().Print(ex.Message & vbCrLf)
+            Return IRhinoCommand.result.failure
+        End Try
 
         For Each myfile As String In FilesArray
             Dim myPreview As String = myfile.Replace("rmtl", "jpg")

@@ -91,6 +91,9 @@ Public Class CommandTests
     <Fact>
     Public Sub TotsMaterialsRendersEachMaterialOnTheObjects()
         BehindLicence()
+        Environment.CurrentDirectory = TempFolder
+        Assert.False(App.RunScript("TotsMaterials"))
+        Assert.DoesNotContain("Exception", History())
         Dim files = FixedFolder("C:\Users\Taltezo\Desktop\Materials\", "Gold", "Silver")
         UseGroundPlane("Wood Floor", "Walnut-2")
         Dim box = AddBox("0,0,0", "2,2,2")
@@ -104,6 +107,9 @@ Public Class CommandTests
     <Fact>
     Public Sub RenderTotsTerresRendersEachFloor()
         BehindLicence()
+        Environment.CurrentDirectory = TempFolder
+        Assert.False(App.RunScript("RenderTotsTerres"))
+        Assert.DoesNotContain("Exception", History())
         Dim files = FixedFolder("C:\Users\Taltezo\Desktop\Suelos\", "Clay", "Grass")
         AddBox("0,0,0", "2,2,2")
         Assert.True(App.RunScript("RenderTotsTerres"))
