@@ -37,7 +37,10 @@ Module FuncionesGlobales
         ' under the Wow6432Node redirect.
         Dim Path As String = "Software\\Wow6432Node\\McNeel"
         Dim MMRegistry As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Path, False)
-        If MMRegistry Is Nothing = False Then Return True
+        If MMRegistry Is Nothing = False Then
+            MMRegistry.Close()
+            Return True
+        End If
         Return False
     End Function
     Public Function LeerRegistro(ByVal clave As String) As String

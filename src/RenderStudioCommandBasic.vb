@@ -191,8 +191,8 @@ Public Class RenderTotsTerres
         End Try
 
         For Each myfile As String In FilesArray
-            ' Every "rmtl" in the path becomes "jpg", so floor.rmtl gives floor.jpg beside it.
-            Dim myPreview As String = myfile.Replace("rmtl", "jpg")
+            ' Only the extension becomes "jpg", so floor.rmtl gives floor.jpg beside it.
+            Dim myPreview As String = Path.ChangeExtension(myfile, "jpg")
 
             ' RenderStudioSetGroundPlane reads this shared name, so it must be set before the
             ' command runs.

@@ -30,7 +30,7 @@ Public Class TotsMaterials
         End Try
 
         For Each myfile As String In FilesArray
-            Dim myPreview As String = myfile.Replace("rmtl", "jpg")
+            Dim myPreview As String = Path.ChangeExtension(myfile, "jpg")
 
             Dim iterator2 As MRhinoObjectIterator = New MRhinoObjectIterator(IRhinoObjectIterator.object_state.normal_or_locked_objects, IRhinoObjectIterator.object_category.active_objects)
 
