@@ -31,9 +31,7 @@ Public Class LoadTests
     <Fact>
     Public Sub FirstRunCopyFillsTheUserFolderAndCloses()
         Dim target = TempFolder & Separator & "Render Studio for Brazil"
-        isCopyingMaterialsNow = True
-        Using dlg As New CopyFilesDlg() With {.m_originalFolder = OutputFolder & Separator & "system" & Separator, .m_targetFolder = target}
-            dlg.ShowDialog(Host)
+        Using dlg = CopyWithDialog(OutputFolder & Separator & "system" & Separator, target)
             Assert.Equal(dlg.ProgressBarX1.Maximum, dlg.ProgressBarX1.Value)
             Assert.Equal("100%", dlg.ProgressBarX1.Text)
         End Using
@@ -49,8 +47,8 @@ Public Class LoadTests
         Assert.Equal(100, Directory.GetFiles(TempFolder & Separator & "closed").Length)
     End Sub
 
-    ''' <summary>Shows the copy dialog as the first start does and waits until the copy ends.</summary>
-    Private Sub CopyWithDialog(source As String, target As String, Optional closeWhenTheBarMoves As Boolean = False)
+    ''' <summary>Shows the copy dialog as the first start does, waits until the copy ends and gives the dialog.</summary>
+    Private Function CopyWithDialog(source As String, target As String, Optional closeWhenTheBarMoves As Boolean = False) As CopyFilesDlg
         isCopyingMaterialsNow = True
         Dim dlg As New CopyFilesDlg() With {.m_originalFolder = source, .m_targetFolder = target}
         If closeWhenTheBarMoves Then AddHandler dlg.ProgressBarX1.TextChanged, Sub() If dlg.Visible AndAlso dlg.ProgressBarX1.Value > 0 Then dlg.Close()
@@ -59,7 +57,8 @@ Public Class LoadTests
         While isCopyingMaterialsNow AndAlso DateTime.Now < done
             Application.DoEvents()
         End While
-    End Sub
+        Return dlg
+    End Function
 
     <Fact>
     Public Sub FirstRunCopyEndsOnAMissingSourceOrALockedFile()
