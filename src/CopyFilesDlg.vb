@@ -79,7 +79,7 @@ Public Class CopyFilesDlg
             Me.Invoke(d, New Object() {value})
         Else
             ' Once you go ahead and set the value normally
-            Me.ProgressBarX1.Text = value.ToString()
+            Me.ProgressBarX1.Text = value
         End If
     End Sub
 

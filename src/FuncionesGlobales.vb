@@ -114,9 +114,9 @@ Module FuncionesGlobales
             materialIndex = mymaterial.AddMaterial(onMat)
 
             'REFERENCE
-            idcontent = rdk.ContentLoadFromFile(matFile.ToString())
+            idcontent = rdk.ContentLoadFromFile(matFile)
             'Posar-li la referencia al material que esta carregant
-            materialRef = rdk.SetMaterialInstanceId(idcontent.ToString(), Integer.Parse(materialIndex.ToString()))
+            materialRef = rdk.SetMaterialInstanceId(idcontent.ToString(), materialIndex)
 
             'COMPONENT
             Dim oMaterial As IRhinoMaterial = mymaterial(materialIndex)
@@ -179,9 +179,9 @@ Module FuncionesGlobales
             materialIndex = mymaterial.AddMaterial(onMat)
 
             'REFERENCE
-            idcontent = rdk.ContentLoadFromFile(matFile.ToString())
+            idcontent = rdk.ContentLoadFromFile(matFile)
             'Posar-li la referencia al material que esta carregant
-            materialRef = rdk.SetMaterialInstanceId(idcontent.ToString(), Integer.Parse(materialIndex.ToString()))
+            materialRef = rdk.SetMaterialInstanceId(idcontent.ToString(), materialIndex)
 
             'COMPONENT
             Dim oMaterial As IRhinoMaterial = mymaterial(materialIndex)

@@ -205,15 +205,15 @@ Partial Public Class MainDlg
         Else
 
             'comprovar si es carpeta o fitxer
-            If ListView1.SelectedItems(0).ImageKey.ToString = "FolderIcon" Then
+            If ListView1.SelectedItems(0).ImageKey = "FolderIcon" Then
                 ' es carpeta
                 GP_SetCurrentGPFolder(ListView1.SelectedItems(0).Text)
             Else
                 ' es fitxer
-                m_GPCurrentMaterialName = ListView1.SelectedItems(0).ImageKey.ToString
+                m_GPCurrentMaterialName = ListView1.SelectedItems(0).ImageKey
                 ' These are set before RunScript so that they hold this selection while the
                 ' command runs.
-                myCurrentGPMfilename = m_currentGPPath & ListView1.SelectedItems(0).ImageKey.ToString & ".rmtl"
+                myCurrentGPMfilename = m_currentGPPath & ListView1.SelectedItems(0).ImageKey & ".rmtl"
                 RMA.Rhino.RhUtil.RhinoApp().RunScript("! _RenderStudioSetGroundPlane", 1)
 
             End If
@@ -279,9 +279,9 @@ Partial Public Class MainDlg
         Dim filename As String = Nothing
         ' The .renv file is looked up in the root environment folder under the thumbnail key. For
         ' example, Studio maps to Studio.renv, and that file is created if it is missing.
-        Dim EnvName = m_EnvironmentPath & ListViewEnv.SelectedItems(0).ImageKey.ToString & ".renv"
+        Dim EnvName = m_EnvironmentPath & ListViewEnv.SelectedItems(0).ImageKey & ".renv"
         If System.IO.File.Exists(EnvName) = False Then
-            CreateEnvFile(ListViewEnv.SelectedItems(0).ImageKey.ToString, m_EnvironmentPath)
+            CreateEnvFile(ListViewEnv.SelectedItems(0).ImageKey, m_EnvironmentPath)
         End If
 
         setEnviromentbyFile(EnvName)
@@ -462,10 +462,10 @@ Partial Public Class MainDlg
 
             Dim str As String = Nothing
 
-            Dim fullMaterialName As String = m_currentMaterialPath & ListViewMaterials.SelectedItems(0).ImageKey.ToString & ".rmtl"
+            Dim fullMaterialName As String = m_currentMaterialPath & ListViewMaterials.SelectedItems(0).ImageKey & ".rmtl"
             ' The shared name and path are set before the drag starts, so a drop on a Rhino object
             ' sees this material.
-            m_MatCurrentMaterialName = ListViewMaterials.SelectedItems(0).ImageKey.ToString
+            m_MatCurrentMaterialName = ListViewMaterials.SelectedItems(0).ImageKey
             myCurrentMatFilename = fullMaterialName
 
             str = fullMaterialName
@@ -493,7 +493,7 @@ Partial Public Class MainDlg
         Else
 
             'comprovar si es carpeta o fitxer
-            If ListViewMaterials.SelectedItems(0).ImageKey.ToString = "FolderIcon" Then
+            If ListViewMaterials.SelectedItems(0).ImageKey = "FolderIcon" Then
                 ' es carpeta
                 GP_SetCurrentMaterialFolder(ListViewMaterials.SelectedItems(0).Text)
             Else
@@ -502,8 +502,8 @@ Partial Public Class MainDlg
                 Dim objselected As Boolean = False 'sabries si tens objectes seleccionats?
                 ' es fitxer
 
-                Dim fullMaterialName As String = m_currentMaterialPath & ListViewMaterials.SelectedItems(0).ImageKey.ToString & ".rmtl"
-                m_MatCurrentMaterialName = ListViewMaterials.SelectedItems(0).ImageKey.ToString
+                Dim fullMaterialName As String = m_currentMaterialPath & ListViewMaterials.SelectedItems(0).ImageKey & ".rmtl"
+                m_MatCurrentMaterialName = ListViewMaterials.SelectedItems(0).ImageKey
 
                 ' The iterator covers active objects in normal or locked state, skips lights, and
                 ' visits only selected objects. objselected records whether at least one object

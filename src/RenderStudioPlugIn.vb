@@ -110,7 +110,7 @@ Partial Public Class RenderStudioPlugIn
         Presets.isLicenseOK = False
 
 
-        PlugInPath = My.Application.Info.DirectoryPath.ToString
+        PlugInPath = My.Application.Info.DirectoryPath
 
         m_license = New InteractiveStudios.QlmLicenseLib.QlmLicense
         m_license.DefineProduct(1, "RhinoGold", 1, 0, "<PRODUCT-ENCRYPTION-KEY>", "<PRODUCT-GUID>")
@@ -137,7 +137,7 @@ Partial Public Class RenderStudioPlugIn
             Return True
         End If
         m_userfolder &= Path.DirectorySeparatorChar & "Render Studio for Brazil"
-        m_installationPath = My.Application.Info.DirectoryPath.ToString
+        m_installationPath = My.Application.Info.DirectoryPath
 
         If (Not Directory.Exists(m_userfolder)) Then
             Directory.CreateDirectory(m_userfolder)
