@@ -267,15 +267,12 @@ Module FuncionesGlobales
 
 
         Dim data As Byte()
-        Dim obj As Object
         ' Spaces, commas and hyphens in the name become underscores, but parentheses do not,
         ' unlike in CreateMaterialFile. For example, family "Gold Yellow" and name "Polished-1"
         ' give "GroundPlanes_GoldYellow_Polished_1". A name of Nothing throws here.
         Dim nameToContruction As String = "GroundPlanes_" + (family.Replace(" ", "")) + "_" + name.Replace(" ", "_").Replace(",", "_").Replace("-", "_")
         Dim rm As New System.Resources.ResourceManager("RhinoGoldRenderStudioBrazil.Materials_GroundPlates", System.Reflection.Assembly.GetExecutingAssembly)
-        data = Nothing
-        obj = rm.GetObject(nameToContruction)
-        data = obj
+        data = rm.GetObject(nameToContruction)
         ' GetObject returns Nothing for a missing resource key, so an unknown name returns False
         ' and writes no file.
         If data Is Nothing Then Return False
@@ -302,13 +299,10 @@ Module FuncionesGlobales
         match = match.Replace("-", "_")
         match = match.Replace("(", "_")
         match = match.Replace(")", "_")
-        Dim obj As Object
         Dim nameToContruction As String = "Material_" + (family.Replace(" ", "")) + "_" + match
 
         Dim rm As New System.Resources.ResourceManager("RhinoGoldRenderStudioBrazil.Materials_Materials", System.Reflection.Assembly.GetExecutingAssembly)
-        data = Nothing
-        obj = rm.GetObject(nameToContruction)
-        data = obj
+        data = rm.GetObject(nameToContruction)
         If data Is Nothing Then Return False
         Dim fs As New FileStream(pathToCreateFile + name + ".rmtl", FileMode.Create)
         fs.Write(data, 0, data.Length)
@@ -330,15 +324,12 @@ Module FuncionesGlobales
         match = match.Replace("-", "_")
         match = match.Replace("(", "_")
         match = match.Replace(")", "_")
-        Dim obj As Object
         ' For example, name "Studio-2" gives the resource key "Environment_Studio_2", while the
         ' file is still written as "Studio-2.renv".
         Dim nameToContruction As String = "Environment_" + match
 
         Dim rm As New System.Resources.ResourceManager("RhinoGoldRenderStudioBrazil.Environment", System.Reflection.Assembly.GetExecutingAssembly)
-        data = Nothing
-        obj = rm.GetObject(nameToContruction)
-        data = obj
+        data = rm.GetObject(nameToContruction)
         If data Is Nothing Then Return False
         Dim fs As New FileStream(pathToCreateFile + name + ".renv", FileMode.Create)
         fs.Write(data, 0, data.Length)

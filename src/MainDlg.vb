@@ -260,13 +260,12 @@ Partial Public Class MainDlg
         files = System.IO.Directory.GetFiles(myDirectory, "*.png")
         Dim myFile As String
         For Each myFile In files
-            Dim myMtlFile = myFile
-            Dim myThumbLabel = myMtlFile.Replace(myDirectory, "")
+            Dim myThumbLabel = myFile.Replace(myDirectory, "")
 
             myThumbLabel = myThumbLabel.Replace(".png", "")
 
-            If System.IO.File.Exists(myMtlFile) Then
-                ImageList1.Images.Add(myThumbLabel, New System.Drawing.Bitmap(myMtlFile))
+            If System.IO.File.Exists(myFile) Then
+                ImageList1.Images.Add(myThumbLabel, New System.Drawing.Bitmap(myFile))
                 ListViewEnv.Items.Add(myThumbLabel, myThumbLabel)
             End If
 
@@ -276,7 +275,6 @@ Partial Public Class MainDlg
 
 
     Private Sub ListViewEnv_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListViewEnv.DoubleClick
-        Dim filename As String = Nothing
         ' The .renv file is looked up in the root environment folder under the thumbnail key. For
         ' example, Studio maps to Studio.renv, and that file is created if it is missing.
         Dim EnvName = m_EnvironmentPath & ListViewEnv.SelectedItems(0).ImageKey & ".renv"
@@ -410,15 +408,14 @@ Partial Public Class MainDlg
         files = System.IO.Directory.GetFiles(myDirectory, "*.png")
         Dim myFile As String
         For Each myFile In files
-            Dim myThumbFile = myFile
-            Dim myThumbLabel = myThumbFile.Replace(myDirectory, "")
+            Dim myThumbLabel = myFile.Replace(myDirectory, "")
             If myThumbLabel = ".svn" Then
                 Continue For
             End If
             myThumbLabel = myThumbLabel.Replace(".png", "")
 
-            If System.IO.File.Exists(myThumbFile) Then
-                ImageList3.Images.Add(myThumbLabel, New System.Drawing.Bitmap(myThumbFile))
+            If System.IO.File.Exists(myFile) Then
+                ImageList3.Images.Add(myThumbLabel, New System.Drawing.Bitmap(myFile))
                 ListViewMaterials.Items.Add(myThumbLabel, myThumbLabel)
             End If
 
@@ -447,10 +444,7 @@ Partial Public Class MainDlg
 
         ' The item under the pointer is selected here because the list view updates its selection
         ' only after MouseDown. Without this, the drag would carry the previous selection.
-        Dim pt As New Point(e.X, e.Y)
-        Dim x As Integer = pt.X
-        Dim y As Integer = pt.Y
-        lvi = CType(sender, ListView).GetItemAt(x, y)
+        lvi = lv.GetItemAt(e.X, e.Y)
         If Not (lvi Is Nothing) Then
             lvi.Selected = True
         End If

@@ -38,7 +38,6 @@ Public Class RenderStudioSetGroundPlane
         '-----------------------
         ' Create an iterator for the objects in the document.
         Dim iterator, iterator2 As MRhinoObjectIterator
-        Dim count As Integer = 0
         iterator = New MRhinoObjectIterator(IRhinoObjectIterator.object_state.normal_or_locked_objects, IRhinoObjectIterator.object_category.active_objects)
 
         ' Don't search in lights.
@@ -62,13 +61,10 @@ Public Class RenderStudioSetGroundPlane
             End If
         Next
 
-        Dim punt3d_1 = New On3dPoint()
-        Dim punt3d_2 = New On3dPoint()
-
         ' Both corners start at the box centre and drop to its lowest z, so the plane sits under
         ' the objects.
-        punt3d_1 = GroundPlanebbox.Center()
-        punt3d_2 = GroundPlanebbox.Center()
+        Dim punt3d_1 = GroundPlanebbox.Center()
+        Dim punt3d_2 = GroundPlanebbox.Center()
         punt3d_1.z = GroundPlanebbox.Min().z
         punt3d_2.z = GroundPlanebbox.Min().z
 
@@ -116,7 +112,6 @@ Public Class RenderStudioSetGroundPlane
 
         ' The material file is created from the family and material name when it is absent.
         If Not File.Exists(myCurrentGPMfilename) Then
-            Dim newGPMname = m_GPFamily + "_" + m_GPCurrentMaterialName
             CreateGPMaterialFile(m_GPFamily, m_GPCurrentMaterialName, m_GroundPlanePath + m_GPFamily + Path.DirectorySeparatorChar)
         End If
 
