@@ -1,4 +1,4 @@
-''' <summary>The plug-in's other commands, run by name through the host: jobs 5, 9 to 13.</summary>
+''' <summary>The plug-in's other commands, run by name through the host.</summary>
 Public Class CommandTests
     Inherits HostTest
 

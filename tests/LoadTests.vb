@@ -1,4 +1,4 @@
-''' <summary>Job 1: the load, the licence refusal, the user folder and the first-run copy.</summary>
+''' <summary>The load, the licence refusal, the user folder and the first-run copy.</summary>
 Public Class LoadTests
     Inherits HostTest
 

@@ -1,4 +1,4 @@
-''' <summary>Resource files, SetMaterial and the drop target (job 7).</summary>
+''' <summary>Resource files, SetMaterial and the drop target.</summary>
 Public Class MaterialTests
     Inherits HostTest
 

@@ -1,4 +1,4 @@
-''' <summary>The studio command and its window: jobs 2, 3, 4, 6, 8, 9 and 14.</summary>
+''' <summary>The studio command and its window.</summary>
 Public Class StudioTests
     Inherits HostTest
 
