@@ -76,11 +76,10 @@ Public Class CommandTests
     End Sub
 
     ''' <summary>
-    ''' Makes the batch commands' fixed folder, as a folder of that literal name here, and gives
-    ''' its material files as the commands list them.
+    ''' Makes the batch commands' fixed folder, as a folder of that literal name in the working
+    ''' directory the test has set, and gives its material files as the commands list them.
     ''' </summary>
     Private Function FixedFolder(name As String, ParamArray materials As String()) As String()
-        Environment.CurrentDirectory = TempFolder
         Directory.CreateDirectory(name)
         For Each material In materials
             File.WriteAllText(Path.Combine(name, material & ".rmtl"), "material" & vbLf & material & vbLf)
